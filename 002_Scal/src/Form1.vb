@@ -125,7 +125,7 @@ Public Class Form1
                 pn = Regex.Replace(pr, "'n'", k.ToString)
                 ' An evaluator result of "正无穷大" cannot go through Double.Parse, so it is taken as
                 ' Double.MaxValue.
-                If rund.DataOut(pn) = "正无穷大" Then
+                If CStr(rund.DataOut(pn)) = "正无穷大" Then
                     xx = Double.MaxValue
                 Else
                     xx = Double.Parse(rund.DataOut(pn))
@@ -133,7 +133,7 @@ Public Class Form1
                 Do While xx <= Double.Parse(rund.DataOut(bjd))
                     k = k + 1
                     pn = Regex.Replace(pr, "'n'", k.ToString)
-                    If rund.DataOut(pn) = "正无穷大" Then
+                    If CStr(rund.DataOut(pn)) = "正无穷大" Then
                         xx = Double.MaxValue
                     Else
                         xx = Double.Parse(rund.DataOut(pn))
@@ -146,7 +146,7 @@ Public Class Form1
                 Loop
             Case ">=", "(>=)"
                 pn = Regex.Replace(pr, "'n'", k.ToString)
-                If rund.DataOut(pn) = "正无穷大" Then
+                If CStr(rund.DataOut(pn)) = "正无穷大" Then
                     xx = Double.MaxValue
                 Else
                     xx = Double.Parse(rund.DataOut(pn))
@@ -154,7 +154,7 @@ Public Class Form1
                 Do While xx < Double.Parse(rund.DataOut(bjd))
                     k = k + 1
                     pn = Regex.Replace(pr, "'n'", k.ToString)
-                    If rund.DataOut(pn) = "正无穷大" Then
+                    If CStr(rund.DataOut(pn)) = "正无穷大" Then
                         xx = Double.MaxValue
                     Else
                         xx = Double.Parse(rund.DataOut(pn))
@@ -165,7 +165,7 @@ Public Class Form1
                 Loop
             Case "<", "(<)"
                 pn = Regex.Replace(pr, "'n'", k.ToString)
-                If rund.DataOut(pn) = "正无穷大" Then
+                If CStr(rund.DataOut(pn)) = "正无穷大" Then
                     xx = Double.MaxValue
                 Else
                     xx = Double.Parse(rund.DataOut(pn))
@@ -173,7 +173,7 @@ Public Class Form1
                 Do While xx >= Double.Parse(rund.DataOut(bjd))
                     k = k + 1
                     pn = Regex.Replace(pr, "'n'", k.ToString)
-                    If rund.DataOut(pn) = "正无穷大" Then
+                    If CStr(rund.DataOut(pn)) = "正无穷大" Then
                         xx = Double.MaxValue
                     Else
                         xx = Double.Parse(rund.DataOut(pn))
@@ -184,7 +184,7 @@ Public Class Form1
                 Loop
             Case "<="
                 pn = Regex.Replace(pr, "'n'", k.ToString)
-                If rund.DataOut(pn) = "正无穷大" Then
+                If CStr(rund.DataOut(pn)) = "正无穷大" Then
                     xx = Double.MaxValue
                 Else
                     xx = Double.Parse(rund.DataOut(pn))
@@ -192,7 +192,7 @@ Public Class Form1
                 Do While xx > Double.Parse(rund.DataOut(bjd))
                     k = k + 1
                     pn = Regex.Replace(pr, "'n'", k.ToString)
-                    If rund.DataOut(pn) = "正无穷大" Then
+                    If CStr(rund.DataOut(pn)) = "正无穷大" Then
                         xx = Double.MaxValue
                     Else
                         xx = Double.Parse(rund.DataOut(pn))
@@ -1372,17 +1372,17 @@ Public Class Form1
     Private Sub rund_FunctionAdd(ByVal FuncName As String, ByRef FuncData As Object()) Handles rund.FunctionAdd
         Select Case FuncName
             Case "equ"
-                runok.ReturnData = equ(CDbl(FuncData(0)), CDbl(FuncData(1)), CDbl(FuncData(2)))
+                rund.ReturnData = equ(CDbl(FuncData(0)), CDbl(FuncData(1)), CDbl(FuncData(2)))
             Case "sum"
-                runok.ReturnData = sum(FuncData)
+                rund.ReturnData = sum(FuncData)
             Case "ave"
-                runok.ReturnData = ave(FuncData)
+                rund.ReturnData = ave(FuncData)
             Case "nu"
-                runok.ReturnData = nu(FuncData)
+                rund.ReturnData = nu(FuncData)
             Case "sumif"
-                runok.ReturnData = sumif(FuncData)
+                rund.ReturnData = sumif(FuncData)
             Case "nuif"
-                runok.ReturnData = nuif(FuncData)
+                rund.ReturnData = nuif(FuncData)
         End Select
     End Sub
 
