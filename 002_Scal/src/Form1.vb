@@ -1303,13 +1303,15 @@ Public Class Form1
 
     ''' <summary>
     ''' The flag must be set before ShowDialog, because closing the dialog activates this form
-    ''' again.
+    ''' again. Mono raises no Activated then, so the handler also runs once the dialog returns; it
+    ''' reloads only while the flag is still set.
     ''' </summary>
     Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         Dim sform As Formx
         sform = New Formx
         Nfok = 1
         sform.ShowDialog()
+        Form1_Activated(Me, EventArgs.Empty)
     End Sub
 
     Private Sub Form1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
