@@ -1,0 +1,62 @@
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives the forms the way a user does: Form1 starts in a working directory of its own, buttons
+''' raise their Click event, and modal dialogs are worked and closed from Application.Idle.
+''' </summary>
+Friend Module Ui
+    Function StartFresh() As Scal.Form1
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(dir)
+        Environment.CurrentDirectory = dir
+        Return Start()
+    End Function
+
+    Function Start() As Scal.Form1
+        Dim f As New Scal.Form1
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Sub Press(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
+    Function Calc(ByVal f As Scal.Form1, ByVal text As String) As String
+        f.TextBox1.Text = text
+        Press(f.PictureBox9)
+        Return f.Label2.Text
+    End Function
+
+    ''' <summary>
+    ''' Clicks a menu entry that opens a modal dialog of type T, runs act once on the dialog when it
+    ''' is open, and returns after the dialog has closed.
+    ''' </summary>
+    Sub WithDialog(Of T As Form)(ByVal menu As MenuItem, ByVal act As Action(Of T))
+        Dim done As Boolean = False
+        Dim idle As EventHandler = Sub(s, e)
+                                       Dim d As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                       If Not done AndAlso d IsNot Nothing AndAlso d.Visible Then
+                                           done = True
+                                           act(d)
+                                       End If
+                                   End Sub
+        AddHandler Application.Idle, idle
+        Try
+            menu.PerformClick()
+        Finally
+            RemoveHandler Application.Idle, idle
+        End Try
+        Assert.True(done)
+    End Sub
+
+    Function Trial() As Xml.XmlDocument
+        Dim x As New Xml.XmlDocument
+        x.Load("mftion.dll")
+        Return x
+    End Function
+End Module
