@@ -154,6 +154,7 @@ Public Class CalculatorTests
         Open()
         Assert.Equal("1", Trial().SelectSingleNode("root/c").InnerText)
     End Sub
+
     <Fact>
     Public Sub EndedTrialSendsUserFunctionsToRegistration()
         Dim f As Scal.Form1 = Open()
@@ -165,12 +166,7 @@ Public Class CalculatorTests
                                            d.Close()
                                        Next
                                    End Sub
-        AddHandler Application.Idle, idle
-        Try
-            f.MenuItem2.PerformClick()
-        Finally
-            RemoveHandler Application.Idle, idle
-        End Try
+        WhileIdle(f.MenuItem2, idle)
         Assert.Contains("Form4", seen)
     End Sub
 End Class

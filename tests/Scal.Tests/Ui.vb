@@ -45,13 +45,20 @@ Friend Module Ui
                                            act(d)
                                        End If
                                    End Sub
+        WhileIdle(menu, idle)
+        Assert.True(done)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a menu entry and runs idle from Application.Idle while the dialogs it opens are modal.
+    ''' </summary>
+    Sub WhileIdle(ByVal menu As MenuItem, ByVal idle As EventHandler)
         AddHandler Application.Idle, idle
         Try
             menu.PerformClick()
         Finally
             RemoveHandler Application.Idle, idle
         End Try
-        Assert.True(done)
     End Sub
 
     Function Trial() As Xml.XmlDocument
