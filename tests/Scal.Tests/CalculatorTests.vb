@@ -66,6 +66,7 @@ Public Class CalculatorTests
         Dim f As Scal.Form1 = Open()
         f.TextBox2.Text = "1,2,3"
         Assert.Equal("6", Calc(f, "sum(<D>)"))
+        Assert.Equal("", Calc(f, "nosuch(1)"))
     End Sub
 
     <Fact>
@@ -166,7 +167,7 @@ Public Class CalculatorTests
                                            d.Close()
                                        Next
                                    End Sub
-        WhileIdle(f.MenuItem2, idle)
+        WhileIdle(AddressOf f.MenuItem2.PerformClick, idle)
         Assert.Contains("Form4", seen)
     End Sub
 End Class

@@ -1,19 +1,18 @@
 Public Class LibraryTests
-    Private WithEvents Fun As New ExpForM.Fun
-
-    Private Sub Fun_FunctionAdd(ByVal FuncName As String, ByRef FuncData As Object()) Handles Fun.FunctionAdd
-        If FuncName = "minus" Then Fun.ReturnData = FuncData(0) - FuncData(1)
-    End Sub
-
     <Fact>
-    Public Sub UnknownFunctionsAreAnsweredThroughFunctionAdd()
-        Fun.FromName = "科学计算器"
-        Assert.Equal(7.0, CDbl(Fun.DataOut("MINUS(10,4)+1")))
-    End Sub
-
-    <Fact>
-    Public Sub UnansweredFunctionsGiveNothing()
-        Fun.FromName = "科学计算器"
-        Assert.Null(Fun.DataOut("nosuch(1)"))
+    Public Sub AnOutsideCallerGetsTheRegistrationMessageAndNothing()
+        Dim Calc As New ExpForM.Fun
+        Calc.FromName = "Example"
+        Dim result As Object = 0
+        Dim seen As New List(Of String)
+        Dim idle As EventHandler = Sub(s, e)
+                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToList()
+                                           seen.Add(d.GetType().Name)
+                                           d.Close()
+                                       Next
+                                   End Sub
+        WhileIdle(Sub() result = Calc.DataOut("1+2"), idle)
+        Assert.Contains("MessageBoxForm", seen)
+        Assert.Null(result)
     End Sub
 End Class

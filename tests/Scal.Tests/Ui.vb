@@ -45,17 +45,18 @@ Friend Module Ui
                                            act(d)
                                        End If
                                    End Sub
-        WhileIdle(menu, idle)
+        WhileIdle(AddressOf menu.PerformClick, idle)
         Assert.True(done)
     End Sub
 
     ''' <summary>
-    ''' Clicks a menu entry and runs idle from Application.Idle while the dialogs it opens are modal.
+    ''' Runs an action, such as a menu click, and runs idle from Application.Idle while the dialogs
+    ''' it opens are modal.
     ''' </summary>
-    Sub WhileIdle(ByVal menu As MenuItem, ByVal idle As EventHandler)
+    Sub WhileIdle(ByVal act As Action, ByVal idle As EventHandler)
         AddHandler Application.Idle, idle
         Try
-            menu.PerformClick()
+            act()
         Finally
             RemoveHandler Application.Idle, idle
         End Try
