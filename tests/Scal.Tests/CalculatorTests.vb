@@ -160,14 +160,6 @@ Public Class CalculatorTests
     Public Sub EndedTrialSendsUserFunctionsToRegistration()
         Dim f As Scal.Form1 = Open()
         File.WriteAllText("mftion.dll", "<?xml version='1.0' encoding='utf-8'?><root><c>80</c><j>12345</j><h>123.456</h></root>")
-        Dim seen As New List(Of String)
-        Dim idle As EventHandler = Sub(s, e)
-                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot f AndAlso x.Visible).ToList()
-                                           seen.Add(d.GetType().Name)
-                                           d.Close()
-                                       Next
-                                   End Sub
-        WhileIdle(AddressOf f.MenuItem2.PerformClick, idle)
-        Assert.Contains("Form4", seen)
+        Assert.Contains("Form4", DialogsClosedWhile(AddressOf f.MenuItem2.PerformClick))
     End Sub
 End Class

@@ -62,6 +62,22 @@ Friend Module Ui
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Runs an action and closes every form it shows, from Application.Idle, returning their type
+    ''' names. Forms already open before the action are left alone.
+    ''' </summary>
+    Function DialogsClosedWhile(ByVal act As Action) As List(Of String)
+        Dim shown As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim seen As New List(Of String)
+        WhileIdle(act, Sub(s, e)
+                           For Each d As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Not shown.Contains(x)).ToList()
+                               seen.Add(d.GetType().Name)
+                               d.Close()
+                           Next
+                       End Sub)
+        Return seen
+    End Function
+
     Function Trial() As Xml.XmlDocument
         Dim x As New Xml.XmlDocument
         x.Load("mftion.dll")
