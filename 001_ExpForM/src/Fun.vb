@@ -179,7 +179,7 @@ Public Class Fun
                 Count = Count + 1
             Else
                 If DataT <> "" Then
-                    If DataT <> " " Then
+                    If Trim(DataT) <> "" Then
                         DataT = Trim(DataT)
                         Ts = Mid(DataT, 1, 1)
                         Tw = Mid(DataT, Len(DataT), 1)
@@ -215,7 +215,7 @@ Public Class Fun
                 Count = Count + 1
             End If
         Next
-        If DataT <> "" And DataT <> " " Then
+        If Trim(DataT) <> "" Then
             DataT = Trim(DataT)
             Ts = Mid(DataT, 1, 1)
             Tw = Mid(DataT, Len(DataT), 1)
@@ -526,7 +526,7 @@ Public Class Fun
                 End If
                 If z > 0 Then
                     If z / 10 ^ y < 1 Then
-                        xd = Xs(0) & "." & Split(z / 10 ^ y, ".")(1)
+                        xd = Xs(0) & "." & Split(CDec(z / 10 ^ y), ".")(1)
                     ElseIf Xs(0).StartsWith("-") Then
                         xd = CStr(CDbl(Xs(0)) - 1)
                     Else

@@ -35,6 +35,8 @@ Public Class CalculatorTests
     <InlineData("1+2*3", "7")>
     <InlineData("2^3^2", "512")>
     <InlineData("-3+5", "2")>
+    <InlineData("(1+2)  *3", "9")>
+    <InlineData("(1+2)  ", "3")>
     <InlineData("3×4÷2", "6")>
     <InlineData("1&2", "12")>
     <InlineData("log(2,8)", "3")>
