@@ -216,7 +216,7 @@ Public Class Form1
     ''' with n=2 gives h=1, y=0+4+4=8 and 8/3 ≈ 2.667, which is exact.
     ''' </summary>
     Private Function gral(ByVal f As String, ByVal a As String, ByVal b As String, ByVal n As String) As String
-        On Error Resume Next
+        On Error GoTo Fail
         Dim N1 As Integer
         Dim x As Double
         Dim t As String
@@ -243,6 +243,11 @@ Public Class Form1
         Next
 
         gral = CStr(y * h / 3)
+        Exit Function
+        ' A limit or term that does not come out as a number leaves the result empty rather than
+        ' a wrong integral.
+Fail:
+        gral = ""
 
     End Function
 
@@ -516,9 +521,9 @@ Public Class Form1
                 ReDim aa(0)
                 ' xs starts at -1 because the opening parenthesis is already consumed. Each "("
                 ' lowers it and each ")" raises it, so it reaches 0 at the parenthesis that closes
-                ' this call. A comma splits arguments only while xs is -1, so commas inside nested
-                ' calls stay inside their argument.
-                Do While xs < 0 Or j > ntx.Length
+                ' this call, or the text ends first. A comma splits arguments only while xs is -1, so
+                ' commas inside nested calls stay inside their argument.
+                Do While xs < 0 And j < ntx.Length
                     If ntx.Substring(j, 1) = "(" Then
                         xs = xs - 1
                     End If
@@ -562,8 +567,11 @@ Public Class Form1
                 pt = XmlData.ChildNodes.Item(1).ChildNodes.Item(i).ChildNodes.Item(1).Value
 
                 ' The last argument still ends with the closing parenthesis, so it is cut off. A
-                ' last argument of just ")" means the call had no arguments and becomes "".
-                If aa(UBound(aa)).Length > 1 Then
+                ' last argument of just ")" means the call had no arguments and becomes "". A call
+                ' left open at the end of the text keeps its last argument whole, as the evaluator
+                ' closes an open parenthesis at the end.
+                If xs < 0 Then
+                ElseIf aa(UBound(aa)).Length > 1 Then
                     aa(UBound(aa)) = aa(UBound(aa)).Substring(0, aa(UBound(aa)).Length - 1)
                 Else
                     aa(UBound(aa)) = ""
@@ -637,7 +645,7 @@ Public Class Form1
             xs = -1
             i = 0
             ReDim aa(0)
-            Do While xs < 0 Or i > ntx.Length
+            Do While xs < 0 And i < ntx.Length
                 If ntx.Substring(i, 1) = "(" Then
                     xs = xs - 1
                 End If
@@ -676,7 +684,8 @@ Public Class Form1
                 i = i + 1
             Loop
 
-            If aa(UBound(aa)).Length > 1 Then
+            If xs < 0 Then
+            ElseIf aa(UBound(aa)).Length > 1 Then
                 aa(UBound(aa)) = aa(UBound(aa)).Substring(0, aa(UBound(aa)).Length - 1)
             Else
                 aa(UBound(aa)) = ""
@@ -731,7 +740,7 @@ Public Class Form1
             xs = -1
             i = 0
             ReDim aa(0)
-            Do While xs < 0 Or i > ntx.Length
+            Do While xs < 0 And i < ntx.Length
                 If ntx.Substring(i, 1) = "(" Then
                     xs = xs - 1
                 End If
@@ -770,7 +779,8 @@ Public Class Form1
                 i = i + 1
             Loop
 
-            If aa(UBound(aa)).Length > 1 Then
+            If xs < 0 Then
+            ElseIf aa(UBound(aa)).Length > 1 Then
                 aa(UBound(aa)) = aa(UBound(aa)).Substring(0, aa(UBound(aa)).Length - 1)
             Else
                 aa(UBound(aa)) = ""
@@ -826,6 +836,8 @@ Public Class Form1
             Err.Clear()
             XmlData.Load("funcs.xml")
             If Err.Number <> 0 Then
+                ' The failed load above cleared the document, so the empty Root is built again.
+                XmlData.LoadXml("<?xml version='1.0' encoding='utf-8'?><Root></Root>")
                 Err.Clear()
                 Jxml.Load("mftion.dll")
 

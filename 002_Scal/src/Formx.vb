@@ -435,6 +435,14 @@ Public Class Formx
             Dim FieldNode As XmlNode
             Dim j As Integer
             Err.Clear()
+            ' The function name becomes the element name itself, so it must be a valid XML element
+            ' name. A name with spaces or a leading digit cannot be created, and then nothing is
+            ' removed or saved and the fields are kept.
+            CNode = XmlData.CreateNode(XmlNodeType.Element, TextBox2.Text, "")
+            If Err.Number <> 0 Then
+                MsgBox("函数名无效，请检查。")
+                Exit Sub
+            End If
             ' Removing the selected entry first means saving under a new name replaces the old
             ' definition instead of leaving both. If nothing matches, RemoveChild raises an error,
             ' which On Error Resume Next skips.
@@ -442,9 +450,6 @@ Public Class Formx
             ' Removing any entry that already has the typed name means a duplicate name overwrites
             ' the stored definition, so each name appears at most once under Root.
             XmlData.ChildNodes(1).RemoveChild(XmlData.ChildNodes(1).Item(TextBox2.Text))
-            ' The function name becomes the element name itself, so it must be a valid XML element
-            ' name. A name with spaces or a leading digit cannot be created.
-            CNode = XmlData.CreateNode(XmlNodeType.Element, TextBox2.Text, "")
             ' The three CDATA children must stay in this order: description, expression, parameter
             ' count. PictureBox31_Click reads them back by position 0, 1 and 2, so reordering here
             ' would swap fields when a definition is loaded.
@@ -459,8 +464,13 @@ Public Class Formx
             CNode.AppendChild(FieldNode)
             XmlData.ChildNodes(1).AppendChild(CNode)
             ' funcs.xml is overwritten with the whole document on each save, so the file always
-            ' matches the list rebuilt below.
+            ' matches the list rebuilt below. When it cannot be written, the fields are kept.
+            Err.Clear()
             XmlData.Save("funcs.xml")
+            If Err.Number <> 0 Then
+                MsgBox("函数保存失败：" & Err.Description)
+                Exit Sub
+            End If
             ' The list is rebuilt from the document rather than patched. That keeps it in step
             ' with the removals and append above, including the case where a replaced entry moves
             ' to the end.

@@ -84,6 +84,7 @@ Public Class CalculatorTests
     <Theory>
     <InlineData("pro(1,'n','n',>,3)", "10")>
     <InlineData("pro(1,'n'^2,'n'^2,>,10)", "30")>
+    <InlineData("pro(1,'n','n',>,3", "10")>
     Public Sub ProSumsASeries(ByVal input As String, ByVal result As String)
         Assert.Equal(result, Calc(Open(), input))
     End Sub
@@ -93,6 +94,8 @@ Public Class CalculatorTests
         Dim f As Scal.Form1 = Open()
         Assert.Equal(8 / 3, CDbl(Calc(f, "gral('nx'^2,0,2,2)")), 9)
         Assert.Equal("4", Calc(f, "gral(sum('nx',1),0,2,2)"))
+        Assert.Equal(8 / 3, CDbl(Calc(f, "gral('nx'^2,0,2,2")), 9)
+        Assert.Equal("", Calc(f, "gral('nx'^2,0,nosuch(2),2)"))
     End Sub
 
     <Fact>
@@ -127,11 +130,15 @@ Public Class CalculatorTests
                 d.ComboBox2.SelectedItem = "sq"
                 Press(d.PictureBox31)
                 Assert.Equal("'x'^2", d.TextBox1.Text)
+                d.TextBox2.Text = "s q"
+                Assert.Contains("MessageBoxForm", DialogsClosedWhile(Sub() Press(d.PictureBox22)))
+                Assert.Equal("'x'^2", d.TextBox1.Text)
                 d.Close()
             End Sub)
         Assert.True(File.ReadAllText("funcs.xml").Contains("<sq>"))
         Assert.Contains("sq(x) 平方", f.ComboBox1.Items.Cast(Of String)())
         Assert.Equal("10", Calc(f, "sq(3)+1"))
+        Assert.Equal("9", Calc(f, "sq(3"))
     End Sub
 
     <Fact>
