@@ -12,9 +12,6 @@ Public Class Fun
         On Error Resume Next
         Dxi = Dxi + 1
         ReDim Preserve DxData(Dxi)
-        Err.Clear()
-        Dim i As Integer
-        i = UBound(DxD)
         DxData(Dxi).Ndata = DxD
         Return Dxi
     End Function
@@ -88,10 +85,9 @@ Public Class Fun
     Public Event FunctionAdd(ByVal FuncName As String, ByRef FuncData As Object())
     Private Function GetOutFuncData(ByVal FuncName As String, ByRef FuncData As Object()) As Object
         On Error Resume Next
-        Dim FuncOut As Object
         ' GetData is reset first, so a handler that never sets ReturnData yields Nothing rather
         ' than an earlier result.
-        GetData = FuncOut
+        GetData = Nothing
         RaiseEvent FunctionAdd(FuncName, FuncData)
         Return GetData
     End Function
@@ -243,7 +239,7 @@ Public Class Fun
         SfData(Sfi) = "("
         Dxi = 0
         ReDim DxData(Dxi)
-        DxData(Sfi).Ndata = ""
+        DxData(Dxi).Ndata = ""
         Pd = 0
         Do While Pd <= UBound(FuncTxt)
             tfs = FuncTxt(Pd)
@@ -266,7 +262,7 @@ Public Class Fun
                     Else
                         ReDim FunVS(1)
                         ' The top of the stack is the right operand, so FunVS is in reverse order.
-                        ' FuncRun flips it back: for "7-2", FunVS is (2,7) and FuncDates is (7,2),
+                        ' FuncRun flips it back: for "7-2", FunVS is (2,7) and FuncArgs is (7,2),
                         ' giving 5.
                         FunVS(0) = DxDataOut()
                         FunVS(1) = DxDataOut()
@@ -414,16 +410,12 @@ Public Class Fun
 
     Public Function DataOut(ByVal FuncTxt As String) As Object
         On Error Resume Next
-        Dim FuncOut As Object, Funs As Object
         ' Evaluation runs only for the registered host name. Any other FromName shows a message
         ' and returns Nothing.
         If Fname = "科学计算器" Then
             ReadTxt(FuncTxt)
-            Funs = DataRun(DataTxt)
+            DataOut = DataRun(DataTxt)
             Err.Clear()
-            FuncOut = ""
-            FuncOut = Funs
-            DataOut = FuncOut
         Else
             MsgBox("ExpForM.dll没有注册，请联系register@mail.example进行注册。")
         End If
@@ -431,68 +423,68 @@ Public Class Fun
 
     Private Function FuncRun(ByVal FuncName As String, ByVal FuncData() As Object) As Object
         On Error Resume Next
-        Dim FuncDates() As Object, i As Long, MaxI As Long
+        Dim FuncArgs() As Object, i As Long, MaxI As Long
         MaxI = UBound(FuncData)
-        ReDim FuncDates(MaxI)
+        ReDim FuncArgs(MaxI)
         ' Reverses the stack order so that index 0 is the leftmost argument.
         For i = 0 To MaxI
-            FuncDates(MaxI - i) = FuncData(i)
+            FuncArgs(MaxI - i) = FuncData(i)
         Next
         ' Names are matched case-insensitively.
         Select Case LCase(FuncName)
             Case "+"
-                FuncRun = Cdblx(FuncDates(0)) + Cdblx(FuncDates(1))
+                FuncRun = Cdblx(FuncArgs(0)) + Cdblx(FuncArgs(1))
             Case "-"
-                FuncRun = Cdblx(FuncDates(0)) - Cdblx(FuncDates(1))
+                FuncRun = Cdblx(FuncArgs(0)) - Cdblx(FuncArgs(1))
             Case "*"
-                FuncRun = Cdblx(FuncDates(0)) * Cdblx(FuncDates(1))
+                FuncRun = Cdblx(FuncArgs(0)) * Cdblx(FuncArgs(1))
             Case "/"
-                FuncRun = Cdblx(FuncDates(0)) / Cdblx(FuncDates(1))
+                FuncRun = Cdblx(FuncArgs(0)) / Cdblx(FuncArgs(1))
             Case "^"
-                FuncRun = Cdblx(FuncDates(0)) ^ Cdblx(FuncDates(1))
+                FuncRun = Cdblx(FuncArgs(0)) ^ Cdblx(FuncArgs(1))
             Case "?_?"
-                FuncRun = -Cdblx(FuncDates(0))
+                FuncRun = -Cdblx(FuncArgs(0))
             Case "&"
                 ' Concatenates the raw values with no numeric conversion, so 1&2 gives "12".
-                FuncRun = FuncDates(0) & FuncDates(1)
+                FuncRun = FuncArgs(0) & FuncArgs(1)
             Case "sin"
-                FuncRun = Math.Sin(Cdblx(FuncDates(0)))
+                FuncRun = Math.Sin(Cdblx(FuncArgs(0)))
             Case "cos"
-                FuncRun = Math.Cos(Cdblx(FuncDates(0)))
+                FuncRun = Math.Cos(Cdblx(FuncArgs(0)))
             Case "e"
                 ' e and pi scale their argument: e(2) is 2e, and pi(1) is Atan(1)*4, which is pi.
-                FuncRun = Math.Exp(1) * Cdblx(FuncDates(0))
+                FuncRun = Math.Exp(1) * Cdblx(FuncArgs(0))
             Case "pi"
-                FuncRun = Math.Atan(1) * 4 * Cdblx(FuncDates(0))
+                FuncRun = Math.Atan(1) * 4 * Cdblx(FuncArgs(0))
             Case "abs"
-                FuncRun = Math.Abs(Cdblx(FuncDates(0)))
+                FuncRun = Math.Abs(Cdblx(FuncArgs(0)))
             Case "atan"
-                FuncRun = Math.Atan(Cdblx(FuncDates(0)))
+                FuncRun = Math.Atan(Cdblx(FuncArgs(0)))
             Case "cosh"
-                FuncRun = (Math.Exp(Cdblx(FuncDates(0))) + Math.Exp(-Cdblx(FuncDates(0)))) / 2
+                FuncRun = (Math.Exp(Cdblx(FuncArgs(0))) + Math.Exp(-Cdblx(FuncArgs(0)))) / 2
             Case "tanh"
-                FuncRun = (Math.Exp(Cdblx(FuncDates(0))) - Math.Exp(-Cdblx(FuncDates(0)))) / (Math.Exp(Cdblx(FuncDates(0))) + Math.Exp(-CDbl(FuncDates(0))))
+                FuncRun = (Math.Exp(Cdblx(FuncArgs(0))) - Math.Exp(-Cdblx(FuncArgs(0)))) / (Math.Exp(Cdblx(FuncArgs(0))) + Math.Exp(-CDbl(FuncArgs(0))))
             Case "sinh"
-                FuncRun = (Math.Exp(Cdblx(FuncDates(0))) - Math.Exp(-Cdblx(FuncDates(0)))) / 2
+                FuncRun = (Math.Exp(Cdblx(FuncArgs(0))) - Math.Exp(-Cdblx(FuncArgs(0)))) / 2
             Case "exp"
-                FuncRun = Math.Exp(Cdblx(FuncDates(0)))
+                FuncRun = Math.Exp(Cdblx(FuncArgs(0)))
             Case "mod"
-                FuncRun = Cdblx(FuncDates(0)) Mod Cdblx(FuncDates(1))
+                FuncRun = Cdblx(FuncArgs(0)) Mod Cdblx(FuncArgs(1))
             Case "log"
                 ' The first argument is the base: log(2,8) is 3.
-                FuncRun = Math.Log(Cdblx(FuncDates(1))) / Math.Log(Cdblx(FuncDates(0)))
+                FuncRun = Math.Log(Cdblx(FuncArgs(1))) / Math.Log(Cdblx(FuncArgs(0)))
             Case "ln"
-                FuncRun = Math.Log(Cdblx(FuncDates(0)))
+                FuncRun = Math.Log(Cdblx(FuncArgs(0)))
             Case "lg"
-                FuncRun = Math.Log(Cdblx(FuncDates(0))) / Math.Log(10)
+                FuncRun = Math.Log(Cdblx(FuncArgs(0))) / Math.Log(10)
             Case "roundx"
-                FuncRun = Roundx(FuncDates(0), CInt(Cdblx(FuncDates(1))))
+                FuncRun = Roundx(FuncArgs(0), CInt(Cdblx(FuncArgs(1))))
             Case "j"
-                FuncRun = j(FuncDates(0))
+                FuncRun = j(FuncArgs(0))
             Case "γ"
-                FuncRun = Gamma(FuncDates(0))
+                FuncRun = Gamma(FuncArgs(0))
             Case Else
-                FuncRun = GetOutFuncData(LCase(FuncName), FuncDates)
+                FuncRun = GetOutFuncData(LCase(FuncName), FuncArgs)
         End Select
     End Function
     ''' <summary>
