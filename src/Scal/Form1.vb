@@ -111,7 +111,6 @@ Public Class Form1
         Dim pn As String
         Dim k As Integer
         Dim i As Integer
-        Dim re As Regex
         rund.FromName = "科学计算器"
 
         x = rund.DataOut(x)
@@ -258,9 +257,9 @@ Fail:
     ''' </summary>
     Private Function equ(ByVal a As Double, ByVal b As Double, ByVal c As Double) As String
         If b ^ 2 - 4 * a * c > 0 Then
-            Return CStr((-b + (b ^ 2 - 4 * a * c) ^ 0.5) / CDbl((2 * a).ToString)) & "," & CStr((-b - (b ^ 2 - 4 * a * c) ^ 0.5) / CDbl((2 * a).ToString))
+            Return CStr((-b + (b ^ 2 - 4 * a * c) ^ 0.5) / (2 * a)) & "," & CStr((-b - (b ^ 2 - 4 * a * c) ^ 0.5) / (2 * a))
         ElseIf b ^ 2 - 4 * a * c = 0 Then
-            Return CStr((-b) / CDbl((2 * a).ToString))
+            Return CStr((-b) / (2 * a))
         Else
             Return "此方程无实数根"
         End If
@@ -346,7 +345,6 @@ Fail:
     ''' </summary>
     Private Function nu(ByVal FData As Object()) As String
         Dim i As Integer
-        Dim s As Object
         Err.Clear()
         i = UBound(FData)
         If Err.Number = 0 And FData(0) <> "" Then
@@ -410,7 +408,6 @@ Fail:
     Private Sub PictureBox9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox9.Click
         Dim txt As String
         runok.FromName = "科学计算器"
-        Inherit = ""
         Inherit = Label2.Text
         Label2.Text = ""
         If CheckBox1.Checked Then
